@@ -1,0 +1,18 @@
+Public Class frmAttachDetach
+
+    Private Sub frmAttachDetach_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        cmdClose.Text = LangText.Item(104)
+        ' Any value but exactly "Connected", including an empty or unset one, shows the disconnect
+        ' text 107.
+        If gNotifyUserStats = "Connected" Then
+            lblInfo.Text = LangText.Item(106)
+        Else
+            lblInfo.Text = LangText.Item(107)
+        End If
+
+    End Sub
+
+    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+        Close()
+    End Sub
+End Class

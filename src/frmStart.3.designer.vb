@@ -1,0 +1,56 @@
+Partial Class frmStart
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents sBarProgress As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents olvTitle As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvArtist As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvAlbum As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvGenre As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvYear As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvRating As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvComment As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvDescriptionText As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvBitrate As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvMediaType As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvFileSize As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvIsCompilation As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvTrackNumber As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvTotalTracks As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvDiscNumber As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvTotalDiscCount As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvDateAdded As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvLength As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvFileType As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvFilePath As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvId As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents olvDBId As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents RatingRenderer As BrightIdeasSoftware.MultiImageRenderer
+    Friend WithEvents BackgroundWorkerBuiltList As System.ComponentModel.BackgroundWorker
+    Friend WithEvents iml16x16 As System.Windows.Forms.ImageList
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDebugOn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSearchForiPods As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VisualStyler1 As SkinSoft.VisualStyler.VisualStyler
+    Friend WithEvents txtOutPutFormat As System.Windows.Forms.ComboBox
+    Friend WithEvents GoClassicProToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuExit2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuActionMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCopy2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSearch2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLanguageMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEnglish2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGerman2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSpanish2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpdoc2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSupport2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGoClassicPro As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDebugOn2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuAbout2 As System.Windows.Forms.ToolStripMenuItem
+End Class
