@@ -716,7 +716,7 @@ Setupcopyfile:
                     Dim key1061 As Long = 0 'artwork image we are looking at
                     Dim album1061 As Long = 0 'largest artwork width found so far
 
-                    sPicPath = GetTempDirectory() + "\" + sArtistname + "\" + sAlbumName + ".jpg"
+                    sPicPath = GetTempDirectory() + "\" + sArtistname + " - " + sAlbumName + ".jpg"
 
                     ' The picture is written only if absent. It is deleted again at the end of
                     ' each track, so each track uses its own artwork.

@@ -1,5 +1,6 @@
 ''' <summary>
-''' Sets Action to "YES", "ALL", "NO" or "NOALL" for the caller to read.
+''' Sets Action for FrmCopy to read: "OverwriteAll" (Yes), "SkipAll" (Yes to all), "CancelAll"
+''' (No) or "Cancel" (No to all).
 ''' </summary>
 Public Class FrmCopyError
 
@@ -16,7 +17,7 @@ Public Class FrmCopyError
 
 7630:   On Error GoTo err_
 
-7640:   Action = "YES"
+7640:   Action = "OverwriteAll"
 7650:   Close()
 
 
@@ -36,7 +37,7 @@ err_:
 
 7690:   On Error GoTo err_
 
-7700:   Action = "ALL"
+7700:   Action = "SkipAll"
 7710:   Close()
 
 
@@ -53,7 +54,7 @@ err_:
 
 7750:   On Error GoTo err_
 
-7760:   Action = "NO"
+7760:   Action = "CancelAll"
 7770:   Me.Hide()
 
 7780:   Exit Sub
@@ -69,7 +70,7 @@ err_:
 
 7810:   On Error GoTo err_
 
-7820:   Action = "NOALL"
+7820:   Action = "Cancel"
 7830:   Close()
 
 7840:   Exit Sub

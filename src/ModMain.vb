@@ -7,10 +7,10 @@ Module ModMain
     Public CopyTracks As New List(Of PodLib.Parsers.iTunesDB.Track)
     Public iPodGuid As New List(Of System.String)
     ''' <summary>
-    ''' Indices 0 to 200 exist. The language routine fills 0 to 113, so a new text needs the same
-    ''' new index in every language block.
+    ''' Indices 0 to 248 exist, up to the highest one FrmCopy reads. The language routine fills 0
+    ''' to 113, so a new text needs the same new index in every language block.
     ''' </summary>
-    Public LangText(200) As Object
+    Public LangText(248) As Object
     Public Action, rLanguage, iPodDrive As String
     Public DebugMode As Boolean = True
     Public DebugOn As Boolean = False
@@ -69,8 +69,8 @@ Module ModMain
         End Try
 
         Dim DebugLogFile As String
-        ' The log file is looked for under the user's Documents folder.
-        DebugLogFile = Environment.GetFolderPath(System.Environment.SpecialFolder.Personal) & "\SelleNix\iDump\iDump Log.txt"
+        ' The log that frmStart_Load writes, in the user's Documents folder.
+        DebugLogFile = Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) & "\iDumpClassic_log.txt"
         If File.Exists(DebugLogFile) = False Then
             DebugLogFile = False
         End If

@@ -3,7 +3,7 @@ Public Class frmAbout
 
     Private Sub frmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Entry 104 is also the close caption in frmAttachDetach.
-        cmdClose.Text = LangText.Item(104)
+        cmdClose.Text = LangText(104)
         lblinfo2.Text = "Version: " & Application.ProductVersion
         ' Languages other than DE, EN, ES and IT match no branch, so lblinfo5 keeps the text
         ' loaded from the form's resources.

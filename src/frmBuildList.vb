@@ -27,7 +27,7 @@ Public Class frmBuildList
     End Sub
 
     Private Sub tmrMonitor_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrMonitor.Tick
-        If CBool(GetSetting(Application.ProductName, "Option", "Paused", CStr(False))) Then
+        If CBool(GetSetting(AppName, AppSettings, "StartSplash2000", CStr(False))) Then
             DoClose = True
         End If
     End Sub

@@ -13,7 +13,7 @@ Public Class frmSplash
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' Checked on every 50 ms tick, so the screen closes on the first tick when NoSplash is
         ' "Yes".
-        If GetSetting("ClassicPodMulti", "Interface", "NoSplash", "") = "Yes" Then Me.Close() : Exit Sub
+        If GetSetting(AppName, AppSettings, "NoSplash", "") = "Yes" Then Me.Close() : Exit Sub
         ProgressBar1.Value = CInt(ccx)
         ccx += 1
         ' Wrap before 101 reaches the bar, since Value must stay within the default 0-100 range or

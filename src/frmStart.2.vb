@@ -125,7 +125,7 @@ ErrorHandling:
         Resume Next
     End Sub
 
-    Private Sub frmStart_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmStart_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         SaveSettings()
     End Sub
 End Class

@@ -34,7 +34,7 @@ Partial Public Class frmStart
     ''' Sets up the song grid, debug logging and interface language, then starts listening for
     ''' players being plugged in or removed.
     ''' </summary>
-    Private Sub frmStart_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmStart_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' -- 9410
 
@@ -287,7 +287,7 @@ Partial Public Class frmStart
 
         ' An empty default means no language has been stored yet. That case triggers the first-run
         ' prompt.
-        rLanguage = GetSetting("iDump!Classic", "Options", "Language", "")
+        rLanguage = GetSetting(AppName, AppSettings, "language", "")
 
         If rLanguage = "" Then
 
@@ -296,16 +296,18 @@ Partial Public Class frmStart
             frmLanguage.ShowDialog()
 
             Application.DoEvents()
+            ' LanguageChange below ticks and saves the language that rLanguage names.
+            rLanguage = Action
 
             Select Case Action
                 Case "English"
                     language("English")
-                Case "Español"
-                    language("Español")
-                Case "Deutsch"
-                    language("Deutsch")
-                Case "Français"
-                    language("Français")
+                Case "Spanish"
+                    language("Spanish")
+                Case "German"
+                    language("German")
+                Case "French"
+                    language("French")
             End Select
 
         Else

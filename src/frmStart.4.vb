@@ -134,7 +134,7 @@ ErrorHandler:
     ''' <summary>
     ''' Has the same caption, LangText(43), as cmdCopy and mnuCopy2. It only hands off to StartCopy.
     ''' </summary>
-    Private Sub mnuStartCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuStartCopy.Click
+    Private Sub mnuStartCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuStartCopy.Click, mnuCopy2.Click
         StartCopy()
     End Sub
 

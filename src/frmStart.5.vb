@@ -191,6 +191,8 @@ ReSearch:
         Next
 
         PodLib.DebugLogger.LogUnhandledException("Past iPod SCAN")
+        ' The search is over: the splash closes before the list fills or frmNoiPod shows.
+        SaveSetting(AppName, AppSettings, "NoSplash", "Yes")
 
         If ModMain.iPods.Count > 0 Then
 

@@ -25,6 +25,8 @@ Partial Public Class frmStart
             MsgBox("Cant add playlist to the list songs")
             Exit Sub
         End Try
+        ' No playlist has the placeholder's name, nor that of a box just cleared: show the whole list.
+        If Pl Is Nothing Then Pl = iPod.Playlists(0)
         olvSongs.SuspendLayout()
         Application.DoEvents()
         ' Lists over 2000 tracks open frmBuildList on the worker and then pump messages for about
@@ -200,7 +202,9 @@ Partial Public Class frmStart
         End If
         olvSongs.Cursor = Cursors.WaitCursor
         Application.DoEvents()
+        If olvSongs.Objects.Count > 2000 Then StartMultiSelect()
         olvSongs.CheckedObjectsEnumerable = olvSongs.Objects
+        SaveSetting("iDump", "MultiSelect", "Cancel", "True")
         olvSongs.Cursor = Cursors.Default
         UpdateSelected()
     End Sub
@@ -212,8 +216,10 @@ Partial Public Class frmStart
         End If
         olvSongs.Cursor = Cursors.WaitCursor
         Application.DoEvents()
+        If olvSongs.Objects.Count > 2000 Then StartMultiSelect()
         ' Assigning Nothing unchecks every object.
         olvSongs.CheckedObjects = Nothing
+        SaveSetting("iDump", "MultiSelect", "Cancel", "True")
         olvSongs.Cursor = Cursors.Default
         UpdateSelected()
     End Sub
@@ -230,7 +236,7 @@ Partial Public Class frmStart
         tmrIsCheckedItems.Enabled = True
     End Sub
 
-    Private Sub mnuSearchForiPods_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSearchForiPods.Click
+    Private Sub mnuSearchForiPods_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSearchForiPods.Click, mnuSearch2.Click
         FindiPods()
     End Sub
 
@@ -256,7 +262,7 @@ ErrorHandler:
 
     End Sub
 
-    Private Sub cmdClearSearchBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdClearSearchBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picPictureBox.Click
         txtSearch.Text = ""
     End Sub
 
@@ -338,6 +344,120 @@ ErrorHandler:
 ErrorHandler:
 16690:  MsgBox(Err.Description & "mnuGerman_Click" & Erl, vbExclamation, "Error")
 16700:  Resume Next
+    End Sub
+
+    Private Sub mnuSpanish2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSpanish2.Click
+16710:  On Error GoTo ErrorHandler
+16720:  Call language("Spanish")
+        rLanguage = "Spanish"
+16730:  Call LanguageChange()
+16740:  SaveSetting(AppName, AppSettings, "language", "Spanish")
+16750:  Me.Refresh()
+16760:  Exit Sub
+ErrorHandler:
+16770:  MsgBox(Err.Description & "mnuSpanish_Click" & Erl, vbExclamation, "Error")
+16780:  Resume Next
+    End Sub
+
+    Private Sub mnuFrench2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFrench2.Click
+16790:  On Error GoTo ErrorHandler
+16800:  Call language("French")
+        rLanguage = "French"
+16810:  Call LanguageChange()
+16820:  SaveSetting(AppName, AppSettings, "language", "French")
+16830:  Me.Refresh()
+16840:  Exit Sub
+ErrorHandler:
+16850:  MsgBox(Err.Description & "mnuFrench_Click" & Erl, vbExclamation, "Error")
+16860:  Resume Next
+    End Sub
+
+    ''' <summary>
+    ''' Turns logging on or off at once, as frmStart_Load does; SaveSettings keeps the choice for the
+    ''' next start. CheckOnClick has already flipped the tick.
+    ''' </summary>
+    Private Sub mnuDebugOn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDebugOn2.Click
+        DebugOn = mnuDebugOn2.Checked
+        If DebugOn Then
+            mnuDebugOn2.Text = LangText(102)
+            PodLib.DebugLogger.StartLogging(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\iDumpClassic_log.txt")
+            PodLib.DebugLogger.LogUnhandledException("iDump! -- Logging is on")
+        Else
+            mnuDebugOn2.Text = LangText(103)
+            PodLib.DebugLogger.StopLogging()
+        End If
+    End Sub
+
+    Private Sub mnuAbout2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout2.Click
+        frmAbout.ShowDialog()
+    End Sub
+
+    Private Sub mnuHelpdoc2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpdoc2.Click
+        Process.Start("https://docs.example/wiki/display/DOC/Problemas+con+mi+iPod")
+    End Sub
+
+    Private Sub mnuSupport2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSupport2.Click, mnuCheckForUpdates.Click
+        Process.Start("http://www.backup-tool.example")
+    End Sub
+
+    Private Sub mnuGoClassicPro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGoClassicPro.Click
+        Process.Start("http://www.phone-manager.example/purchase.html")
+    End Sub
+
+    Private Sub tmrCheckNewVersion_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrCheckNewVersion.Tick
+        tmrCheckNewVersion.Enabled = False
+        mnuSupport2_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the upgrade offer once in the status bar.
+    ''' </summary>
+    Private Sub tmrAdvert_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrAdvert.Tick
+        tmrAdvert.Enabled = False
+        sBarStatus2.Text = mnuGoClassicPro.Text
+    End Sub
+
+    ''' <summary>
+    ''' Starts the first search for devices once the form has loaded.
+    ''' </summary>
+    Private Sub tmrListenForDevices_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrListenForDevices.Tick
+        If Not bFinishedFirstiPodSearch And Not BGfindDevices.IsBusy Then BGfindDevices.RunWorkerAsync()
+    End Sub
+
+    Private Sub BGfindDevices_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BGfindDevices.DoWork
+        FindiPods()
+    End Sub
+
+    ''' <summary>
+    ''' The Copy button and Actions > Start copy are on while any track is checked.
+    ''' </summary>
+    Private Sub tmrIsCheckedItems_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrIsCheckedItems.Tick
+        cmdCopy.Enabled = olvSongs.CheckedObjects.Count > 0
+        mnuCopy2.Enabled = cmdCopy.Enabled
+    End Sub
+
+    Private Sub olvSongs_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles olvSongs.SelectedIndexChanged
+        UpdateSelected()
+    End Sub
+
+    ''' <summary>
+    ''' Shows FrmMultiSelect while Select all or Deselect all works through a list of over 2000
+    ''' tracks; the handler closes it through the MultiSelect/Cancel setting when done.
+    ''' </summary>
+    Private Sub StartMultiSelect()
+        SelectTotal = olvSongs.Objects.Count
+        SaveSetting("iDump", "MultiSelect", "Cancel", "False")
+        backgroundWorkerMultiSelect.RunWorkerAsync()
+        For i As Long = 1 To 100
+            System.Threading.Thread.Sleep(50)
+            Application.DoEvents()
+        Next
+    End Sub
+
+    Private Sub backgroundWorkerMultiSelect_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles backgroundWorkerMultiSelect.DoWork
+        Dim mForm As New FrmMultiSelect
+        mForm.StartPosition = FormStartPosition.CenterParent
+        mForm.ShowDialog()
     End Sub
 
 
