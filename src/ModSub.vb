@@ -48,10 +48,10 @@ Module ModSub
 
     ''' <summary>
     ''' The rating column's value: "" for no rating, else "1" to "5", the number of stars, which
-    ''' are the keys of that column's image map. The device stores stars x 20.
+    ''' are the keys of that column's image map.
     ''' </summary>
     Public Function GetRating(ByVal rowObject As Object) As Object
-        Dim stars As Integer = CType(rowObject, PodLib.Parsers.iTunesDB.Track).Rating \ 20
+        Dim stars As Integer = CType(rowObject, PodLib.Parsers.iTunesDB.Track).Rating
         If stars <= 0 Then Return ""
         Return CStr(stars)
     End Function

@@ -202,7 +202,7 @@ Partial Public Class frmStart
         End If
         olvSongs.Cursor = Cursors.WaitCursor
         Application.DoEvents()
-        If olvSongs.Objects.Count > 2000 Then StartMultiSelect()
+        If olvSongs.Items.Count > 2000 Then StartMultiSelect()
         olvSongs.CheckedObjectsEnumerable = olvSongs.Objects
         SaveSetting("iDump", "MultiSelect", "Cancel", "True")
         olvSongs.Cursor = Cursors.Default
@@ -216,7 +216,7 @@ Partial Public Class frmStart
         End If
         olvSongs.Cursor = Cursors.WaitCursor
         Application.DoEvents()
-        If olvSongs.Objects.Count > 2000 Then StartMultiSelect()
+        If olvSongs.Items.Count > 2000 Then StartMultiSelect()
         ' Assigning Nothing unchecks every object.
         olvSongs.CheckedObjects = Nothing
         SaveSetting("iDump", "MultiSelect", "Cancel", "True")
@@ -445,7 +445,7 @@ ErrorHandler:
     ''' tracks; the handler closes it through the MultiSelect/Cancel setting when done.
     ''' </summary>
     Private Sub StartMultiSelect()
-        SelectTotal = olvSongs.Objects.Count
+        SelectTotal = olvSongs.Items.Count
         SaveSetting("iDump", "MultiSelect", "Cancel", "False")
         backgroundWorkerMultiSelect.RunWorkerAsync()
         For i As Long = 1 To 100

@@ -1,0 +1,37 @@
+Imports iDumpClassic2013
+
+Namespace iDumpClassic2013.Tests
+
+    ''' <summary>
+    ''' Issue: the program builds and its main window opens.
+    ''' </summary>
+    Public Class StartTests
+        Implements IDisposable
+
+        Public Sub New()
+            Ui.Run(Sub() TheProgram.ForgetSettings())
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Ui.Run(Sub() TheProgram.Close())
+        End Sub
+
+        <Fact>
+        Public Sub MainFormHasTheSongGridColumnsAndTheSavedSettings()
+            Ui.Run(Sub()
+                       Dim output As String = TheProgram.NewFolder()
+                       SaveSetting(ModSub.SRegAppName, ModSub.SRegSectName, ModSub.SRegSubKey1, output)
+                       SaveSetting(ModSub.SRegAppName, ModSub.SRegSectName, ModSub.SRegSubKey6, "\artist - \title")
+                       SaveSetting(ModSub.SRegAppName, ModSub.SRegSectName, ModSub.SRegSubKey3, 1)
+
+                       Dim main As frmStart = TheProgram.Start(TheProgram.NewFolder(True))
+
+                       Assert.Equal(25, main.olvSongs.Columns.Count)
+                       Assert.Equal(output, main.txtBrowsePath.Text)
+                       Assert.Equal("\artist - \title", main.txtOutPutFormat.Text)
+                       Assert.True(main.optUnattended.Checked)
+                   End Sub)
+        End Sub
+    End Class
+
+End Namespace
