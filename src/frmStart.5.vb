@@ -193,6 +193,10 @@ ReSearch:
         PodLib.DebugLogger.LogUnhandledException("Past iPod SCAN")
         ' The search is over: the splash closes before the list fills or frmNoiPod shows.
         SaveSetting(AppName, AppSettings, "NoSplash", "Yes")
+        Do While BackgroundWorker2.IsBusy
+            Thread.Sleep(10)
+            Application.DoEvents()
+        Loop
 
         If ModMain.iPods.Count > 0 Then
 

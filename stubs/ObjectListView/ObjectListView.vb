@@ -20,6 +20,7 @@ Namespace BrightIdeasSoftware
 
         Private allObjects As New List(Of Object)
         Private shown As New List(Of Object)
+        Private shownIndex As New Dictionary(Of Object, Integer)(New ReferenceComparer())
         Private ReadOnly checkedSet As New HashSet(Of Object)(New ReferenceComparer())
         Private _filter As IModelFilter
         Private _ownerDraw As Boolean = True
@@ -165,10 +166,10 @@ Namespace BrightIdeasSoftware
             Return shown(index)
         End Function
 
+        ''' <summary>The row of an object among the rows shown; -1 when it is not shown.</summary>
         Public Function IndexOf(ByVal modelObject As Object) As Integer
-            For i As Integer = 0 To shown.Count - 1
-                If shown(i) Is modelObject Then Return i
-            Next
+            Dim i As Integer
+            If modelObject IsNot Nothing AndAlso shownIndex.TryGetValue(modelObject, i) Then Return i
             Return -1
         End Function
 
@@ -190,11 +191,16 @@ Namespace BrightIdeasSoftware
                 Return
             End If
             Dim rows As New List(Of Object)
+            Dim index As New Dictionary(Of Object, Integer)(New ReferenceComparer())
             For Each o As Object In allObjects
-                If _filter Is Nothing OrElse _filter.Filter(o) Then rows.Add(o)
+                If _filter Is Nothing OrElse _filter.Filter(o) Then
+                    If o IsNot Nothing AndAlso Not index.ContainsKey(o) Then index(o) = rows.Count
+                    rows.Add(o)
+                End If
             Next
             If MyBase.VirtualListSize > 0 Then MyBase.SelectedIndices.Clear()
             shown = rows
+            shownIndex = index
             MyBase.VirtualListSize = rows.Count
             UpdateEmptyMessage()
             Invalidate(True)
@@ -205,8 +211,7 @@ Namespace BrightIdeasSoftware
             Dim texts(Math.Max(Columns.Count, 1) - 1) As String
             For i As Integer = 0 To Columns.Count - 1
                 Dim c As OLVColumn = TryCast(Columns(i), OLVColumn)
-                ' Owner drawing reads the values itself; the item only needs its cells.
-                texts(i) = If(_ownerDraw OrElse c Is Nothing OrElse model Is Nothing, "", c.GetStringValue(model))
+                texts(i) = If(c Is Nothing OrElse model Is Nothing, "", c.GetStringValue(model))
             Next
             e.Item = New ListViewItem(texts)
             e.Item.Tag = model
@@ -265,6 +270,10 @@ Namespace BrightIdeasSoftware
         Private Sub SetObjectChecked(ByVal modelObject As Object, ByVal value As Boolean)
             If modelObject Is Nothing Then Return
             If value Then checkedSet.Add(modelObject) Else checkedSet.Remove(modelObject)
+            If InvokeRequired Then
+                BeginInvoke(New MethodInvoker(Sub() Invalidate()))
+                Return
+            End If
             Dim i As Integer = IndexOf(modelObject)
             If i >= 0 AndAlso IsHandleCreated Then
                 Try
@@ -342,6 +351,10 @@ Namespace BrightIdeasSoftware
         End Sub
 
         Public Sub SelectObject(ByVal modelObject As Object, ByVal setFocus As Boolean)
+            If InvokeRequired Then
+                BeginInvoke(New MethodInvoker(Sub() SelectObject(modelObject, setFocus)))
+                Return
+            End If
             Dim i As Integer = IndexOf(modelObject)
             If i < 0 Then Return
             If Not MyBase.SelectedIndices.Contains(i) Then MyBase.SelectedIndices.Add(i)
@@ -352,6 +365,10 @@ Namespace BrightIdeasSoftware
         End Sub
 
         Public Sub DeselectAll()
+            If InvokeRequired Then
+                BeginInvoke(New MethodInvoker(AddressOf DeselectAll))
+                Return
+            End If
             MyBase.SelectedIndices.Clear()
         End Sub
 
@@ -362,6 +379,10 @@ Namespace BrightIdeasSoftware
         End Sub
 
         Public Sub EnsureModelVisible(ByVal modelObject As Object)
+            If InvokeRequired Then
+                BeginInvoke(New MethodInvoker(Sub() EnsureModelVisible(modelObject)))
+                Return
+            End If
             Dim i As Integer = IndexOf(modelObject)
             If i >= 0 Then EnsureVisible(i)
         End Sub
@@ -439,18 +460,16 @@ Namespace BrightIdeasSoftware
 
         Private Sub UpdateEmptyMessage()
             Dim show As Boolean = shown.Count = 0 AndAlso Not String.IsNullOrEmpty(emptyLabel.Text)
+            ' The label stays visible and is moved out of sight when not wanted: under Mono a label
+            ' hidden and shown again stays below the rows' own child window.
             If show Then
                 Dim top As Integer = If(HeaderStyle = ColumnHeaderStyle.None OrElse View <> View.Details, 0, Font.Height + 10)
                 Dim c As Rectangle = ClientRectangle
-                emptyLabel.Bounds = New Rectangle(c.X, c.Y + top, c.Width, Math.Max(0, c.Height - top))
+                emptyLabel.Bounds = New Rectangle(c.X, c.Y + top, c.Width, Math.Max(1, c.Height - top))
                 emptyLabel.BackColor = BackColor
-            End If
-            emptyLabel.Visible = show
-            If show Then
-                ' Mono keeps the rows' own child window above a label brought back; restacking it
-                ' both ways puts the label on top again.
-                emptyLabel.SendToBack()
-                emptyLabel.BringToFront()
+                emptyLabel.Invalidate()
+            Else
+                emptyLabel.Bounds = New Rectangle(-10, -10, 1, 1)
             End If
         End Sub
 

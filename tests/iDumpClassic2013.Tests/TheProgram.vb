@@ -81,7 +81,7 @@ Namespace iDumpClassic2013.Tests
         ''' </summary>
         Public Shared Sub Close()
             If Not Global.iDumpClassic2013.My.MyProject.Forms.m_frmStart Is Nothing Then
-                Main.Close()
+                If Not Main.IsDisposed Then Main.Close()
                 Global.iDumpClassic2013.My.MyProject.Forms.frmStart = Nothing
             End If
             Ui.WaitFor(Function() Ui.Shown(Function(f) True) Is Nothing, 10)

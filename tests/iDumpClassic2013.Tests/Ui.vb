@@ -14,6 +14,9 @@ Namespace iDumpClassic2013.Tests
         Private Shared ReadOnly Worker As Thread = StartThread()
 
         Private Shared Function StartThread() As Thread
+            ' The program's background workers come from the thread pool; the test runner keeps some
+            ' of its threads busy, and a worker that waits for a new one falls behind the program.
+            ThreadPool.SetMinThreads(16, 16)
             Dim t As New Thread(Sub()
                                     For Each body In Work.GetConsumingEnumerable()
                                         body()
@@ -83,6 +86,21 @@ Namespace iDumpClassic2013.Tests
                                        answer(f)
                                    End Sub
             timer.Start()
+        End Sub
+
+        ''' <summary>
+        ''' Runs the action on the thread that made the form (a dialog that a worker thread shows).
+        ''' </summary>
+        Public Shared Sub OnItsThread(ByVal f As Form, ByVal action As Action)
+            If f.InvokeRequired Then f.Invoke(action) Else action()
+        End Sub
+
+        ''' <summary>
+        ''' Clicks a control the way a mouse click does, including one the form keeps private.
+        ''' </summary>
+        Public Shared Sub Click(ByVal owner As Object, ByVal controlName As String)
+            Dim control As Object = owner.GetType().GetProperty(controlName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(owner)
+            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
         End Sub
 
         ''' <summary>
