@@ -27,26 +27,18 @@ Namespace BrightIdeasSoftware
         Public Property CheckBoxes As Boolean
         Public Property Groupable As Boolean = True
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal title As String, ByVal aspect As String)
-            Me.Text = title
-            Me.AspectName = aspect
-        End Sub
-
         ''' <summary>The cell's value: AspectGetter's result, else the named member's value.</summary>
-        Public Function GetValue(ByVal rowObject As Object) As Object
+        Friend Function GetValue(ByVal rowObject As Object) As Object
             If AspectGetter IsNot Nothing Then Return AspectGetter(rowObject)
             Return GetMemberPath(rowObject, AspectName)
         End Function
 
         ''' <summary>The cell's text: its value through AspectToStringFormat, "" for no value.</summary>
-        Public Function GetStringValue(ByVal rowObject As Object) As String
+        Friend Function GetStringValue(ByVal rowObject As Object) As String
             Return ValueToString(GetValue(rowObject))
         End Function
 
-        Public Function ValueToString(ByVal value As Object) As String
+        Friend Function ValueToString(ByVal value As Object) As String
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return ""
             If String.IsNullOrEmpty(AspectToStringFormat) Then Return value.ToString()
             Try
@@ -56,7 +48,7 @@ Namespace BrightIdeasSoftware
             End Try
         End Function
 
-        Public Function GetImage(ByVal rowObject As Object) As Object
+        Friend Function GetImage(ByVal rowObject As Object) As Object
             Return GetMemberPath(rowObject, ImageAspectName)
         End Function
 

@@ -127,7 +127,7 @@ Namespace BrightIdeasSoftware
             End Set
         End Property
 
-        Public Overridable Sub SetObjects(ByVal collection As IEnumerable)
+        Friend Sub SetObjects(ByVal collection As IEnumerable)
             Dim rows As New List(Of Object)
             If collection IsNot Nothing Then
                 For Each o As Object In collection
@@ -139,7 +139,7 @@ Namespace BrightIdeasSoftware
             BuildList()
         End Sub
 
-        Public Sub ClearObjects()
+        Friend Sub ClearObjects()
             SetObjects(Nothing)
         End Sub
 
@@ -161,13 +161,13 @@ Namespace BrightIdeasSoftware
             End Get
         End Property
 
-        Public Function GetModelObject(ByVal index As Integer) As Object
+        Friend Function GetModelObject(ByVal index As Integer) As Object
             If index < 0 OrElse index >= shown.Count Then Return Nothing
             Return shown(index)
         End Function
 
         ''' <summary>The row of an object among the rows shown; -1 when it is not shown.</summary>
-        Public Function IndexOf(ByVal modelObject As Object) As Integer
+        Friend Function IndexOf(ByVal modelObject As Object) As Integer
             Dim i As Integer
             If modelObject IsNot Nothing AndAlso shownIndex.TryGetValue(modelObject, i) Then Return i
             Return -1
@@ -177,15 +177,8 @@ Namespace BrightIdeasSoftware
             Return TryCast(Columns(index), OLVColumn)
         End Function
 
-        Public Function GetColumn(ByVal name As String) As OLVColumn
-            For Each c As ColumnHeader In Columns
-                If c.Name = name OrElse c.Text = name Then Return TryCast(c, OLVColumn)
-            Next
-            Return Nothing
-        End Function
-
         ''' <summary>Rebuilds the shown rows from the objects and the filter.</summary>
-        Public Sub BuildList()
+        Friend Sub BuildList()
             If InvokeRequired Then
                 Invoke(New MethodInvoker(AddressOf BuildList))
                 Return
@@ -251,7 +244,7 @@ Namespace BrightIdeasSoftware
             End Set
         End Property
 
-        Public Function IsChecked(ByVal modelObject As Object) As Boolean
+        Friend Function IsChecked(ByVal modelObject As Object) As Boolean
             Return modelObject IsNot Nothing AndAlso checkedSet.Contains(modelObject)
         End Function
 
@@ -263,7 +256,7 @@ Namespace BrightIdeasSoftware
             SetObjectChecked(modelObject, False)
         End Sub
 
-        Public Sub ToggleCheckObject(ByVal modelObject As Object)
+        Friend Sub ToggleCheckObject(ByVal modelObject As Object)
             SetObjectChecked(modelObject, Not IsChecked(modelObject))
         End Sub
 
@@ -335,17 +328,6 @@ Namespace BrightIdeasSoftware
             End Set
         End Property
 
-        Public Property SelectedObject As Object
-            Get
-                Dim sel As IList = SelectedObjects
-                Return If(sel.Count = 1, sel(0), Nothing)
-            End Get
-            Set(ByVal value As Object)
-                DeselectAll()
-                SelectObject(value, False)
-            End Set
-        End Property
-
         Public Sub SelectObject(ByVal modelObject As Object)
             SelectObject(modelObject, False)
         End Sub
@@ -370,12 +352,6 @@ Namespace BrightIdeasSoftware
                 Return
             End If
             MyBase.SelectedIndices.Clear()
-        End Sub
-
-        Public Sub SelectAll()
-            For i As Integer = 0 To shown.Count - 1
-                MyBase.SelectedIndices.Add(i)
-            Next
         End Sub
 
         Public Sub EnsureModelVisible(ByVal modelObject As Object)
@@ -556,8 +532,6 @@ Namespace BrightIdeasSoftware
                 SetObjects(rows)
             End Set
         End Property
-
-        Public Property DataMember As String
 
         Private Sub Source_ListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
             If IsDisposed Then Return

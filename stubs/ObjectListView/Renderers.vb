@@ -54,9 +54,6 @@ Namespace BrightIdeasSoftware
         Private ReadOnly keys As New List(Of Object)
         Private ReadOnly images As New List(Of Object)
 
-        Public Sub New()
-        End Sub
-
         ''' <summary>Pairs of key, image (an Image; Nothing draws nothing).</summary>
         Public Sub New(ByVal ParamArray keysAndImages As Object())
             If keysAndImages Is Nothing Then Return
@@ -91,36 +88,11 @@ Namespace BrightIdeasSoftware
 
     End Class
 
-    ''' <summary>Draws an image a number of times in proportion to the cell's numeric value.</summary>
+    ''' <summary>The designer makes one and sets its image count; no column of this program uses it.</summary>
     Public Class MultiImageRenderer
         Inherits BaseRenderer
 
-        Public Property Image As Image
-        Public Property MaxNumberImages As Integer = 10
-        Public Property MinimumValue As Integer = 0
-        Public Property MaximumValue As Integer = 100
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal image As Image, ByVal maxImages As Integer, ByVal minValue As Integer, ByVal maxValue As Integer)
-            Me.Image = image
-            Me.MaxNumberImages = maxImages
-            Me.MinimumValue = minValue
-            Me.MaximumValue = maxValue
-        End Sub
-
-        Public Overrides Sub Render(ByVal g As Graphics, ByVal r As Rectangle, ByVal column As OLVColumn,
-                                    ByVal rowObject As Object, ByVal listView As ObjectListView, ByVal isSelected As Boolean)
-            If Image Is Nothing Then Return
-            Dim v As Double
-            If Not Double.TryParse(column.GetStringValue(rowObject), v) OrElse MaximumValue <= MinimumValue Then Return
-            Dim n As Integer = CInt(Math.Round((Math.Min(Math.Max(v, MinimumValue), MaximumValue) - MinimumValue) / (MaximumValue - MinimumValue) * MaxNumberImages))
-            Dim x As Integer = r.X + 1
-            For i As Integer = 1 To n
-                x += DrawImage(g, r, Image, x)
-            Next
-        End Sub
+        Public Property MaxNumberImages As Integer
 
     End Class
 
@@ -129,10 +101,7 @@ Namespace BrightIdeasSoftware
         Inherits BaseRenderer
 
         Public Property Filter As TextMatchFilter
-        Public Property FillBrush As Brush = New SolidBrush(Color.FromArgb(255, 238, 130))
-
-        Public Sub New()
-        End Sub
+        Private ReadOnly FillBrush As Brush = New SolidBrush(Color.FromArgb(255, 238, 130))
 
         Public Sub New(ByVal filter As TextMatchFilter)
             Me.Filter = filter

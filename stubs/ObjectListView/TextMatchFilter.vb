@@ -17,18 +17,18 @@ Namespace BrightIdeasSoftware
     Public Class TextMatchFilter
         Implements IModelFilter
 
-        Public Enum MatchKind
+        Friend Enum MatchKind
             StringContains
             StringStart
             Regex
         End Enum
 
-        Public ReadOnly Property ListView As ObjectListView
-        Public ReadOnly Property Kind As MatchKind
-        Public ReadOnly Property Texts As String()
+        Friend ReadOnly Property ListView As ObjectListView
+        Friend ReadOnly Property Kind As MatchKind
+        Friend ReadOnly Property Texts As String()
         Private ReadOnly regexes As New List(Of RegexType)
 
-        Public Sub New(ByVal olv As ObjectListView, ByVal kind As MatchKind, ByVal texts As String())
+        Friend Sub New(ByVal olv As ObjectListView, ByVal kind As MatchKind, ByVal texts As String())
             Me.ListView = olv
             Me.Kind = kind
             Dim kept As New List(Of String)
@@ -76,7 +76,7 @@ Namespace BrightIdeasSoftware
             Return False
         End Function
 
-        Public Function IsMatch(ByVal text As String) As Boolean
+        Friend Function IsMatch(ByVal text As String) As Boolean
             If String.IsNullOrEmpty(text) Then Return False
             Select Case Kind
                 Case MatchKind.StringStart
@@ -96,7 +96,7 @@ Namespace BrightIdeasSoftware
         End Function
 
         ''' <summary>The parts of the text that match, for highlighting.</summary>
-        Public Function FindAllMatchedRanges(ByVal text As String) As IEnumerable(Of CharacterRange)
+        Friend Function FindAllMatchedRanges(ByVal text As String) As IEnumerable(Of CharacterRange)
             Dim ranges As New List(Of CharacterRange)
             If String.IsNullOrEmpty(text) Then Return ranges
             Select Case Kind

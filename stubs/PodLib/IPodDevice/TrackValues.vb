@@ -9,21 +9,14 @@ Imports PodLib.Parsers
 
 Namespace PodLib.IPodDevice.Tracks
 
-    ''' <summary>A number of a track that the grid shows as text and sorts by value.</summary>
+    ''' <summary>A number of a track that the grid shows as text.</summary>
     Public MustInherit Class TrackValue
-        Implements IComparable
 
         Protected ReadOnly Value As Long
 
         Protected Sub New(ByVal value As Long)
             Me.Value = value
         End Sub
-
-        Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
-            Dim other = TryCast(obj, TrackValue)
-            If other Is Nothing Then Return 1
-            Return Value.CompareTo(other.Value)
-        End Function
 
     End Class
 
@@ -34,12 +27,6 @@ Namespace PodLib.IPodDevice.Tracks
         Public Sub New(ByVal milliseconds As Long)
             MyBase.New(milliseconds)
         End Sub
-
-        Public ReadOnly Property MilliSeconds As Long
-            Get
-                Return Value
-            End Get
-        End Property
 
         ''' <summary>The whole length in seconds (rounded down).</summary>
         Public ReadOnly Property Seconds As Long
@@ -79,14 +66,12 @@ Namespace PodLib.IPodDevice.Tracks
 
         Private ReadOnly data As Byte()
 
-        Public Sub New(ByVal data As Byte(), ByVal width As Integer, ByVal height As Integer)
+        Friend Sub New(ByVal data As Byte(), ByVal width As Integer)
             Me.data = data
             Me.Width = width
-            Me.Height = height
         End Sub
 
         Public ReadOnly Property Width As Integer
-        Public ReadOnly Property Height As Integer
 
         ''' <summary>The picture as a new Bitmap, or Nothing if it cannot be decoded.</summary>
         Public Function LoadFromFile() As Bitmap
@@ -115,7 +100,7 @@ Namespace PodLib.IPodDevice.Tracks
                         Dim bytes As Byte() = pic.Data.Data
                         Using bmp As Bitmap = Decode(bytes)
                             ' A picture that does not decode is left out.
-                            If bmp IsNot Nothing Then result.Add(New ArtworkImage(bytes, bmp.Width, bmp.Height))
+                            If bmp IsNot Nothing Then result.Add(New ArtworkImage(bytes, bmp.Width))
                         End Using
                     Next
                 End Using
