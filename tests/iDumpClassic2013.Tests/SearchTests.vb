@@ -6,17 +6,9 @@ Namespace iDumpClassic2013.Tests
     ''' Issue: finding iPods at start and on demand, switching device and playlist, filtering the list.
     ''' </summary>
     Public Class SearchTests
-        Implements IDisposable
+        Inherits ProgramTest
 
         Private Shared ReadOnly AllTitles As String() = {"Morning Tone", "Evening Tone", "Square Dance", "Untitled Hum", "Weekly Beeps Episode 1"}
-
-        Public Sub New()
-            Ui.Run(Sub() TheProgram.ForgetSettings())
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Ui.Run(Sub() TheProgram.Close())
-        End Sub
 
         Friend Shared Function Titles(ByVal main As frmStart) As String()
             Return Enumerable.Range(0, main.olvSongs.Items.Count).Select(Function(i) main.olvSongs.Items(i).SubItems(main.olvTitle.Index).Text).ToArray()

@@ -6,15 +6,7 @@ Namespace iDumpClassic2013.Tests
     ''' Issue: the program builds and its main window opens.
     ''' </summary>
     Public Class StartTests
-        Implements IDisposable
-
-        Public Sub New()
-            Ui.Run(Sub() TheProgram.ForgetSettings())
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Ui.Run(Sub() TheProgram.Close())
-        End Sub
+        Inherits ProgramTest
 
         <Fact>
         Public Sub MainFormHasTheSongGridColumnsAndTheSavedSettings()

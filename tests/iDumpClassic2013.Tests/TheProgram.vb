@@ -88,4 +88,19 @@ Namespace iDumpClassic2013.Tests
         End Sub
     End Class
 
+    ''' <summary>
+    ''' A test class whose tests each start from forgotten settings and end with the program closed.
+    ''' </summary>
+    Public MustInherit Class ProgramTest
+        Implements IDisposable
+
+        Protected Sub New()
+            Ui.Run(Sub() TheProgram.ForgetSettings())
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Ui.Run(Sub() TheProgram.Close())
+        End Sub
+    End Class
+
 End Namespace
