@@ -44,13 +44,9 @@ Partial Public Class frmStart
 12140:  mnuStartCopy.Text = LangText(43)
 12150:  cmdDefault.Text = LangText(96)
 
-12160:  lblOutputPreView.Text = Replace(txtOutPutFormat.Text, "#1", LangText(88))
-12170:  lblOutputPreView.Text = Replace(lblOutputPreView.Text, "#2", LangText(89))
-12180:  lblOutputPreView.Text = Replace(lblOutputPreView.Text, "#3", LangText(69))
-12190:  lblOutputPreView.Text = Replace(lblOutputPreView.Text, "#4", LangText(90))
-12200:  lblOutputPreView.Text = Replace(lblOutputPreView.Text, "#5", LangText(97))
-12210:  lblOutputPreView.Text = Replace(lblOutputPreView.Text, "#6", LangText(85))
-12220:  lblOutputPreView.Text = LangText(98) & lblOutputPreView.Text
+        ' The preview is drawn as txtOutPutFormat's own handler draws it, so the one LoadSettings
+        ' restores stays as it was saved, in the chosen language.
+12160:  txtOutPutFormat_TextChanged1(txtOutPutFormat, EventArgs.Empty)
 12230:  Frame1.Text = LangText(16)
 
 12240:  lblOutputFolder.Text = LangText(32)
@@ -106,7 +102,7 @@ ErrorHandler:
     End Sub
 
     ''' <summary>
-    ''' The preview must use the same placeholder map as LanguageChange: #1 artist, #2 album, #3
+    ''' A second placeholder map for the preview, which nothing joins: #1 artist, #2 album, #3
     ''' title, #4 genre, #5 track number, #6 year, using the same LangText indices as the matching
     ''' labels. For example, the pattern "#1 - #3" gives LangText(98) followed by the artist
     ''' caption, " - " and the title caption. Placeholders are replaced in the order #1 to #6, and

@@ -334,7 +334,9 @@ ReSearch:
 
         If bDoAdvert Then
             'Start the advertisements
-            tmrAdvert.Enabled = True
+            ' At start this runs on BGfindDevices' worker, where a started timer never ticks, so the
+            ' form's own thread starts it.
+            Me.BeginInvoke(New MethodInvoker(Sub() tmrAdvert.Enabled = True))
         End If
 
     End Sub
