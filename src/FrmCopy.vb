@@ -343,7 +343,8 @@ Err_:
                     ' Tracks with neither artist nor album go into a LangText(66) folder, named
                     ' after the cleaned title.
                     If track.Artist = "" And track.Album = "" Then
-                        sFullPath = LangText(66) & ("\") & GetCleanFile(track.Title, False, True) & sSrcPath
+                        ' The device file name (sSrcPath) is added below, as for every track.
+                        sFullPath = LangText(66) & ("\") & GetCleanFile(track.Title, False, True)
                     Else
                         ' The "\filepath" token is appended to the text box itself, so it stays
                         ' there for later tracks and runs.
@@ -716,7 +717,7 @@ Setupcopyfile:
                     Dim key1061 As Long = 0 'artwork image we are looking at
                     Dim album1061 As Long = 0 'largest artwork width found so far
 
-                    sPicPath = GetTempDirectory() + "\" + sArtistname + " - " + sAlbumName + ".jpg"
+                    sPicPath = System.IO.Path.Combine(GetTempDirectory(), sArtistname + " - " + sAlbumName + ".jpg")
 
                     ' The picture is written only if absent. It is deleted again at the end of
                     ' each track, so each track uses its own artwork.

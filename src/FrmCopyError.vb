@@ -55,7 +55,8 @@ err_:
 7750:   On Error GoTo err_
 
 7760:   Action = "CancelAll"
-7770:   Me.Hide()
+        ' Close, not Hide: under Mono a hidden modal dialog keeps its ShowDialog waiting.
+7770:   Close()
 
 7780:   Exit Sub
 

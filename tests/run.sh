@@ -22,7 +22,10 @@ PY
 passed=0; failed=0
 for t in $tests; do
   [ -n "${1:-}" ] && [[ "$t" != *"$1"* ]] && continue
-  if timeout 300 mono "$runner" out/tests/iDumpClassic2013.Tests.dll -parallel none -method "$t" > "out/tests/$t.log" 2>&1; then
+  rm -f "out/tests/$t.xml"
+  timeout 300 mono "$runner" out/tests/iDumpClassic2013.Tests.dll -parallel none -method "$t" -xml "out/tests/$t.xml" > "out/tests/$t.log" 2>&1 || true
+  # Judged by the runner's report: Mono may still fail while the process shuts down after it.
+  if grep -q ' passed="1" failed="0" .* errors="0"' "out/tests/$t.xml" 2>/dev/null; then
     passed=$((passed + 1)); echo "PASS $t"
   else
     failed=$((failed + 1)); echo "FAIL $t"; grep -v '^\s*$' "out/tests/$t.log" | sed -n '/\[FAIL\]/,/Finished:/p' | head -40

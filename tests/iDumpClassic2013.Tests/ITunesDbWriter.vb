@@ -226,6 +226,17 @@ Namespace iDumpClassic2013.Tests
 
         ' ---- the sample device (stubs/device) ----
 
+        ''' <summary>
+        ''' Adds 2100 tracks "Copy 1000" to "Copy 3099", each on the first track's file, to the playlist.
+        ''' </summary>
+        Public Sub AddOver2000Tracks(ByVal playlist As DbPlaylist)
+            Dim template As DbTrack = Tracks(0)
+            For id As Integer = 1000 To 3099
+                Tracks.Add(New DbTrack With {.Id = id, .Title = "Copy " & id, .Location = template.Location, .FileSize = template.FileSize})
+                playlist.TrackIds.Add(id)
+            Next
+        End Sub
+
         Public Const SampleDeviceName As String = "Sample iPod"
 
         ''' <summary>The sample device's database content (file sizes as in stubs/device).</summary>

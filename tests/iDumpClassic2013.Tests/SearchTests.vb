@@ -125,11 +125,7 @@ Namespace iDumpClassic2013.Tests
             Ui.Run(Sub()
                        Dim device As String = TheProgram.NewFolder(True)
                        Dim writer As ITunesDbWriter = ITunesDbWriter.Sample()
-                       Dim template As DbTrack = writer.Tracks(0)
-                       For id As Integer = 1000 To 3099
-                           writer.Tracks.Add(New DbTrack With {.Id = id, .Title = "Copy " & id, .Location = template.Location, .FileSize = template.FileSize})
-                           writer.Playlists(1).TrackIds.Add(id)
-                       Next
+                       writer.AddOver2000Tracks(writer.Playlists(1))
                        writer.WriteToDevice(device)
                        Dim main As frmStart = TheProgram.StartListed(device)
                        Dim waitWindowSeen As Boolean = False
