@@ -34,16 +34,14 @@ Module ModSub
     ''' True when Apple's MobileDevice.dll is where Apple Mobile Device Support installs it.
     ''' </summary>
     Public Function isMobileDeviceDLLOK() As Boolean
-        Dim commonFiles As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonProgramFiles)
-        Return commonFiles <> "" AndAlso File.Exists(Path.Combine(commonFiles, "Apple\Mobile Device Support\MobileDevice.dll"))
+        Return File.Exists(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonProgramFiles), "Apple\Mobile Device Support\MobileDevice.dll"))
     End Function
 
     ''' <summary>
     ''' True when iTunes.exe is in the iTunes folder under Program Files.
     ''' </summary>
     Public Function IsiTunesInstalled() As Boolean
-        Dim programFiles As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
-        Return programFiles <> "" AndAlso File.Exists(Path.Combine(programFiles, "iTunes\iTunes.exe"))
+        Return File.Exists(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles), "iTunes\iTunes.exe"))
     End Function
 
     ''' <summary>
