@@ -161,18 +161,12 @@ Namespace iDumpClassic2013.Tests
                        writer.WriteToDevice(device)
                        Dim main As frmStart = TheProgram.StartListed(device)
                        SelectRows(main, "Square Dance")
-                       Dim waitWindowSeen As Boolean
-                       Dim watch As New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
-                       AddHandler watch.Tick, Sub() waitWindowSeen = waitWindowSeen Or Ui.Shown(Function(f) TypeOf f Is FrmMultiSelect) IsNot Nothing
 
                        For Each item In {main.mnuSelectAll, main.mnuDeselectAll}
-                           waitWindowSeen = False
-                           item.PerformClick()
-                           Assert.True(waitWindowSeen, item.Name)
+                           Assert.True(Ui.ShownWhile(Of FrmMultiSelect)(AddressOf item.PerformClick), item.Name)
                            Assert.Equal(If(item Is main.mnuSelectAll, 2105, 0), CheckedTitles(main).Length)
                            Ui.WaitFor(Function() Ui.Shown(Function(f) TypeOf f Is FrmMultiSelect) Is Nothing AndAlso Not main.backgroundWorkerMultiSelect.IsBusy, 10)
                        Next
-                       watch.Dispose()
                    End Sub)
         End Sub
 

@@ -128,16 +128,10 @@ Namespace iDumpClassic2013.Tests
                        writer.AddOver2000Tracks(writer.Playlists(1))
                        writer.WriteToDevice(device)
                        Dim main As frmStart = TheProgram.StartListed(device)
-                       Dim waitWindowSeen As Boolean = False
-                       Dim watch As New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
-                       AddHandler watch.Tick, Sub() waitWindowSeen = waitWindowSeen Or Ui.Shown(Function(f) TypeOf f Is frmBuildList) IsNot Nothing
 
-                       main.cboPlaylists.SelectedItem = "Road Trip"
-
-                       Assert.True(waitWindowSeen)
+                       Assert.True(Ui.ShownWhile(Of frmBuildList)(Sub() main.cboPlaylists.SelectedItem = "Road Trip"))
                        Assert.Equal(2102, main.olvSongs.Items.Count)
                        Ui.WaitFor(Function() Ui.Shown(Function(f) TypeOf f Is frmBuildList) Is Nothing, 5)
-                       watch.Dispose()
                    End Sub)
         End Sub
 

@@ -104,6 +104,19 @@ Namespace iDumpClassic2013.Tests
         End Sub
 
         ''' <summary>
+        ''' True when a form of type T showed at some moment while the action ran.
+        ''' </summary>
+        Public Shared Function ShownWhile(Of T As Form)(ByVal action As Action) As Boolean
+            Dim seen As Boolean = False
+            Using watch As New System.Windows.Forms.Timer With {.Interval = 50}
+                AddHandler watch.Tick, Sub() seen = seen Or Shown(Function(f) TypeOf f Is T) IsNot Nothing
+                watch.Start()
+                action()
+            End Using
+            Return seen
+        End Function
+
+        ''' <summary>
         ''' True for a message box; MessageText gives what it says.
         ''' </summary>
         Public Shared Function IsMessageBox(ByVal f As Form) As Boolean
