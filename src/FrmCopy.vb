@@ -213,9 +213,12 @@ Err_:
         ExistOpts = 0
         errCount = 0
 
-        ' An empty destination shows LangText(64) and ends the run before any track is touched.
+        ' An empty destination shows LangText(64) and ends the run before any track is touched:
+        ' the activity bar stops and the window closes, as the Close button does after a run.
         If Trim(frmStart.txtBrowsePath.Text) = "" Then
             MsgBox(LangText(64))
+            tmrTimer.Enabled = False
+            Me.Close()
             Exit Sub
         End If
 

@@ -297,12 +297,15 @@ Namespace iDumpClassic2013.Tests
                        Ui.WhenShown(AddressOf Ui.IsMessageBox, Sub(box)
                                                                    message = Ui.MessageText(box)
                                                                    box.Close()
-                                                                   Ui.WhenShown(Function(f) TypeOf f Is FrmCopy, Sub(f) f.Close())
                                                                End Sub)
+                       ' A copy window still open after the message gets its own button pressed.
+                       Ui.WhenShown(Function(f) message IsNot Nothing AndAlso TypeOf f Is FrmCopy, Sub(f) CType(f, FrmCopy).cmdCancel.PerformClick())
 
                        main.cmdCopy.PerformClick()
 
                        Assert.Equal(ModMain.LangText(64), message)
+                       Assert.Null(Ui.Shown(Function(f) TypeOf f Is FrmCopy))
+                       Assert.True(main.cmdCopy.Enabled)
                        Assert.Equal({"Square Dance"}, CheckedTitles(main))
                    End Sub)
         End Sub
