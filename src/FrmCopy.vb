@@ -754,6 +754,7 @@ Setupcopyfile:
                                 Catch ex As Exception
                                     If DebugMode Then DebugLogger.LogUnhandledException("Artwork Copy failed:" & ex.Message)
                                 End Try
+                                bTestGetImage.Dispose()
 
                             End If
                             key2000 = 0
@@ -980,6 +981,7 @@ Show_Results:
         Catch ex As Exception
 
         End Try
+        RemoveHandler iPod.FileSystem.FileCopyProgress, AddressOf FileCopy
 
     End Sub
 

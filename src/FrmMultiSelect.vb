@@ -48,9 +48,9 @@ Public Class FrmMultiSelect
                 ' Cnt grows one per 100 ms pass rather than per replaced item; 3 of 12 shows 25.
                 ' Past 100%, or with SelectTotal zero, the assignment throws, and the Catch keeps
                 ' the loop polling.
-                ProgressBar1.Value = Cnt / SelectTotal * 100
+                Me.Invoke(New MethodInvoker(Sub() ProgressBar1.Value = Cnt / SelectTotal * 100))
                 Err = 8280
-                Me.Text = ProgressBar1.Value & "%"
+                Me.Invoke(New MethodInvoker(Sub() Me.Text = ProgressBar1.Value & "%"))
                 Err = 8290
                 Cnt += 1
                 Err = 8300
@@ -61,7 +61,7 @@ Public Class FrmMultiSelect
             ' The loop ends only here, once tmrMonitor has seen the stored Cancel flag.
             If DoClose = True Then
                 Err = 8330
-                Me.Close()
+                Me.Invoke(New MethodInvoker(AddressOf Me.Close))
                 Err = 8340
                 Exit While
             Else

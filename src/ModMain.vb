@@ -72,7 +72,7 @@ Module ModMain
         ' The log that frmStart_Load writes, in the user's Documents folder.
         DebugLogFile = Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) & "\iDumpClassic_log.txt"
         If File.Exists(DebugLogFile) = False Then
-            DebugLogFile = False
+            DebugLogFile = Nothing
         End If
 
         Dim crashReport As New CrashReporterDotNET.ReportCrash
@@ -91,20 +91,20 @@ Module ModMain
     End Sub
 
     ''' <summary>
-    ''' Writes one line to the PodLib log. If that fails, the handler logs the error text and
-    ''' returns.
+    ''' Writes one line to the PodLib log. If that fails, the handler writes the error text to the
+    ''' console and returns.
     ''' </summary>
     Public Sub DebugLog(ByVal Text As String)
         On Error GoTo L0
         PodLib.DebugLogger.LogUnhandledException(Text)
         Exit Sub
 L0:
-        DebugLog(Err.Description & " - On error line " & Erl())
+        System.Console.WriteLine(Err.Description & " - On error line " & Erl())
         Resume Next
     End Sub
 
     Public Function DriveExists(ByVal sDrive As String) As Boolean
-        Dim str As String = String.Empty
+        Dim str As String = String.Join(";", Directory.GetLogicalDrives())
         Dim i, j As Integer
         Dim strArray() As String = str.Split(";")
         For i = 0 To My.Computer.FileSystem.Drives.Count - 1
@@ -843,12 +843,13 @@ L3:
 
     ''' <summary>
     ''' Only prints the parent folder's full path to the console and returns nothing. A null or
-    ''' malformed path prints the exception name instead.
+    ''' malformed path prints the exception name instead, and a drive root, which has no parent,
+    ''' prints nothing.
     ''' </summary>
     Public Sub GetParent(ByVal path As String)
         Try
             Dim dir As DirectoryInfo = Directory.GetParent(path)
-            System.Console.WriteLine(dir.FullName)
+            If dir IsNot Nothing Then System.Console.WriteLine(dir.FullName)
 
         Catch e As ArgumentNullException
             System.Console.WriteLine("ArgumentNullException: ")

@@ -21,8 +21,8 @@ Public Class frmBuildList
 
     Private Sub frmBuildList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.lblInfo.Text = LangText(100)
-        ' DoWork sets ProgressBar1.Value and calls Close from the worker thread; this turns off
-        ' the cross-thread check that would otherwise throw there.
+        ' Turns off the cross-thread check, as frmStart does. DoWork still sets ProgressBar1.Value
+        ' and calls Close through Invoke, on the thread that owns the form.
         Control.CheckForIllegalCrossThreadCalls = False
     End Sub
 
@@ -36,10 +36,10 @@ Public Class frmBuildList
         Dim r As Long = 0
         Do
             If DoClose Then
-                Me.Close()
+                Me.Invoke(New MethodInvoker(AddressOf Me.Close))
                 Exit Do
             End If
-            Me.ProgressBar1.Value = CInt(r)
+            Me.Invoke(New MethodInvoker(Sub() Me.ProgressBar1.Value = CInt(r)))
             r += 1
             ' Keeps r within 0 to 100, the bar's default range.
             If r > 100 Then

@@ -205,7 +205,7 @@ ReSearch:
             ' Entries are added in iPods order, so cboiDevices.SelectedIndex can index iPods
             ' directly in the change handler.
             For Each ipx In ModMain.iPods
-                For Each trklist In ModMain.iPod.Playlists
+                For Each trklist In ipx.Playlists
                     If trklist.IsMaster Then
                         cboiDevices.Items.Add(ipx.Playlists(0).Name)
                         Exit For

@@ -10,6 +10,7 @@ Partial Public Class frmStart
         Dim i As Long
         Dim y As Long
         Dim Pl As iTunesDB.Playlist
+        Dim iChosen As Long = cboPlaylists.SelectedIndex
         i = 0
         y = 0
         Pl = Nothing
@@ -29,17 +30,22 @@ Partial Public Class frmStart
         If Pl Is Nothing Then Pl = iPod.Playlists(0)
         olvSongs.SuspendLayout()
         Application.DoEvents()
-        ' Lists over 2000 tracks open frmBuildList on the worker and then pump messages for about
-        ' 5 seconds (100 x 50 ms) before binding, so the form can appear first.
+        ' Lists over 2000 tracks open frmBuildList on the worker, unless it shows already, and then
+        ' pump messages for about 5 seconds (100 x 50 ms) before binding, so the form can appear first.
         If Pl.TrackCount > 2000 Then
             ' StartSplash2000 stays False while a large list is being built and is set back to
             ' True once binding is done.
             SaveSetting(AppName, AppSettings, "StartSplash2000", False)
-            BackgroundWorkerBuiltList.RunWorkerAsync()
+            If Not BackgroundWorkerBuiltList.IsBusy Then BackgroundWorkerBuiltList.RunWorkerAsync()
             For i = 1 To 100
                 System.Threading.Thread.Sleep(50)
                 Application.DoEvents()
             Next
+            ' A list chosen during the wait has been listed by its own call; this one is not.
+            If cboPlaylists.SelectedIndex <> iChosen Then
+                olvSongs.ResumeLayout()
+                Exit Sub
+            End If
         End If
         olvSongs.DataSource = Pl.BindingTrackList
         olvSongs.ResumeLayout()
@@ -447,7 +453,7 @@ ErrorHandler:
     Private Sub StartMultiSelect()
         SelectTotal = olvSongs.Items.Count
         SaveSetting("iDump", "MultiSelect", "Cancel", "False")
-        backgroundWorkerMultiSelect.RunWorkerAsync()
+        If Not backgroundWorkerMultiSelect.IsBusy Then backgroundWorkerMultiSelect.RunWorkerAsync()
         For i As Long = 1 To 100
             System.Threading.Thread.Sleep(50)
             Application.DoEvents()

@@ -126,11 +126,19 @@ Namespace iDumpClassic2013.Tests
                        Dim device As String = TheProgram.NewFolder(True)
                        Dim writer As ITunesDbWriter = ITunesDbWriter.Sample()
                        writer.AddOver2000Tracks(writer.Playlists(1))
+                       writer.Playlists(0).TrackIds.AddRange(Enumerable.Range(1000, 2100))
                        writer.WriteToDevice(device)
                        Dim main As frmStart = TheProgram.StartListed(device)
 
                        Assert.True(Ui.ShownWhile(Of frmBuildList)(Sub() main.cboPlaylists.SelectedItem = "Road Trip"))
                        Assert.Equal(2102, main.olvSongs.Items.Count)
+                       Ui.WaitFor(Function() Ui.Shown(Function(f) TypeOf f Is frmBuildList) Is Nothing, 5)
+
+                       ' Another large list chosen while the wait window shows is the one listed.
+                       Ui.WhenShown(Function(f) TypeOf f Is frmBuildList, Sub(f) main.cboPlaylists.SelectedItem = "Road Trip")
+                       main.cboPlaylists.SelectedItem = "No Playlist Selected"
+                       Assert.Equal(2102, main.olvSongs.Items.Count)
+                       Assert.Equal("Total Songs: 2102", main.sBarSongs2.Text)
                        Ui.WaitFor(Function() Ui.Shown(Function(f) TypeOf f Is frmBuildList) Is Nothing, 5)
                    End Sub)
         End Sub
