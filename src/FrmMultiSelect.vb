@@ -37,39 +37,24 @@ Public Class FrmMultiSelect
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Dim Err As Integer = 8240
-        Dim CurrCount As Long = 0
-        Err = 8250
         Dim Cnt As Long = 0
         While True
-            Err = 8260
             Try
-                Err = 8270
                 ' Cnt grows one per 100 ms pass rather than per replaced item; 3 of 12 shows 25.
                 ' Past 100%, or with SelectTotal zero, the assignment throws, and the Catch keeps
                 ' the loop polling.
                 Me.Invoke(New MethodInvoker(Sub() ProgressBar1.Value = Cnt / SelectTotal * 100))
-                Err = 8280
                 Me.Invoke(New MethodInvoker(Sub() Me.Text = ProgressBar1.Value & "%"))
-                Err = 8290
                 Cnt += 1
-                Err = 8300
             Catch ex As Exception
-                Err = 8310
             End Try
-            Err = 8320
             ' The loop ends only here, once tmrMonitor has seen the stored Cancel flag.
             If DoClose = True Then
-                Err = 8330
                 Me.Invoke(New MethodInvoker(AddressOf Me.Close))
-                Err = 8340
                 Exit While
             Else
-                Err = 8360
                 System.Windows.Forms.Application.DoEvents()
-                Err = 8370
                 System.Threading.Thread.Sleep(100)
-                Err = 8380
             End If
         End While
     End Sub

@@ -11,12 +11,6 @@ Imports BrightIdeasSoftware
 
 Imports SkinSoft.VisualStyler
 
-Imports ATLparser
-
-Imports ProgressBar
-
-Imports SyncVS
-
 
 Imports System.Data.SqlClient
 
@@ -36,11 +30,9 @@ Partial Public Class frmStart
     ''' </summary>
     Private Sub frmStart_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' -- 9410
-
         Control.CheckForIllegalCrossThreadCalls = False
 
-        ' -----------------------------Empty--StartUp -------------------------------------------- 9420
+        ' -----------------------------Empty--StartUp --------------------------------------------
         olvSongs.AllColumns.Add(Me.olvEmpty)
 
         ' AllColumns holds every column ObjectListView knows about, including hidden ones. Keep
@@ -73,10 +65,8 @@ Partial Public Class frmStart
 
         ' Alternate rows are drawn in a light blue (220, 234, 245). This only shows while
         ' UseAlternatingBackColors is True.
-        olvSongs.AlternateRowBackColor = System.Drawing.Color.FromArgb(CType(CType(220, Byte), Integer), CType(CType(234, Byte), Integer), CType(CType(245, Byte), Integer))
-        olvSongs.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
-                    Or System.Windows.Forms.AnchorStyles.Left) _
-                    Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        olvSongs.AlternateRowBackColor = System.Drawing.Color.FromArgb(220, 234, 245)
+        olvSongs.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
         olvSongs.BackColor = System.Drawing.Color.White
         olvSongs.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         olvSongs.CheckBoxes = True
@@ -88,7 +78,7 @@ Partial Public Class frmStart
         olvSongs.DataSource = Nothing
         olvSongs.EmptyListMsg = "Click File | Connect Player or Right Click on Load Ipod Songs"
         olvSongs.EmptyListMsgFont = New System.Drawing.Font("Perpetua", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        olvSongs.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        olvSongs.ForeColor = System.Drawing.Color.FromArgb(0, 0, 0)
         olvSongs.FullRowSelect = True
         olvSongs.HasCollapsibleGroups = False
         olvSongs.HeaderUsesThemes = False
@@ -99,7 +89,7 @@ Partial Public Class frmStart
         olvSongs.OwnerDraw = True
         ' Alpha 15 out of 255 gives only a faint grey wash over the sorted column, so the
         ' alternate row colours still show through it.
-        olvSongs.SelectedColumnTint = System.Drawing.Color.FromArgb(CType(CType(15, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        olvSongs.SelectedColumnTint = System.Drawing.Color.FromArgb(15, 224, 224, 224)
         olvSongs.ShowGroups = False
         olvSongs.Size = New System.Drawing.Size(850, 433)
         olvSongs.SortGroupItemsByPrimaryColumn = False
