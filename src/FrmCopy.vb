@@ -268,11 +268,11 @@ Err_:
 
             Dim iNumSecs As Long = Second(Date.Now)
 
-            Dim sExtendLevel As String = frmStart.cboPlaylists.Text.Trim
-            Dim mePlaylist As Playlist = iPod.Playlists.GetPlaylistByName(sExtendLevel)
+            Dim sPlaylistName As String = frmStart.cboPlaylists.Text.Trim
+            Dim mePlaylist As Playlist = iPod.Playlists.GetPlaylistByName(sPlaylistName)
             If mePlaylist IsNot Nothing Then
             Else
-                sExtendLevel = "%EMPTY%"
+                sPlaylistName = "%EMPTY%"
             End If
 
             If DebugMode Then DebugLogger.LogUnhandledException("Start Copy track loop.")
@@ -293,7 +293,7 @@ Err_:
                 ' Counts every track, skipped ones included, so "Copying 3 of 12" means the third
                 ' entry reached.
                 iCount = (iCount + 1)
-                Dim sNoSongs As Long = 0
+                Dim iColon As Long = 0
 
                 lblCopying.Text = "Copying " + iCount.ToString + " of " + CopyTracks.Count.ToString
                 lblCurrentFile.Text = track.Artist & " - " & track.Title
@@ -323,10 +323,10 @@ Err_:
                     ' last ":" in the device path. Example: ":iPod_Control:Music:F01:ABCD.mp3"
                     ' gives sSrcPath ":ABCD.mp3". Mid keeps at most 10 characters, colon included,
                     ' so a longer name is cut to 10.
-                    sNoSongs = InStr(CInt(j), (track.FilePath), ":", CompareMethod.Text)
-                    If sNoSongs > 0 Then '
+                    iColon = InStr(CInt(j), track.FilePath, ":", CompareMethod.Text)
+                    If iColon > 0 Then '
                         'have found root directory using ":" so, 
-                        sSrcPath = Mid(track.FilePath, CInt(sNoSongs), 10)
+                        sSrcPath = Mid(track.FilePath, CInt(iColon), 10)
                         Exit Do
                     End If
                     j = j - 1
@@ -716,9 +716,9 @@ Setupcopyfile:
                     End If
 
                     If DebugMode Then DebugLogger.LogUnhandledException("About to create albumart dir.")
-                    Dim key2000 As Long = 0 'index of the largest artwork image
-                    Dim key1061 As Long = 0 'artwork image we are looking at
-                    Dim album1061 As Long = 0 'largest artwork width found so far
+                    Dim iLargestImage As Long = 0 'index of the largest artwork image
+                    Dim iImage As Long = 0 'artwork image we are looking at
+                    Dim iLargestWidth As Long = 0 'largest artwork width found so far
 
                     sPicPath = System.IO.Path.Combine(GetTempDirectory(), sArtistname + " - " + sAlbumName + ".jpg")
 
@@ -728,15 +728,15 @@ Setupcopyfile:
 
                         If track.Artwork.Count > 0 Then
                             Dim sOriginalDir As String = ""
-                            key2000 = 0
+                            iLargestImage = 0
                             Try
                                 ' Picks the widest image, and the strict ">" keeps the first of
-                                ' equal widths. Example: widths 56, 320, 140 give key2000 = 1 and
-                                ' album1061 = 320. If every width is 0, image 0 is used.
-                                For key1061 = 0 To track.Artwork.Count - 1
-                                    If track.Artwork(CInt(key1061)).Width > album1061 Then
-                                        album1061 = track.Artwork(CInt(key1061)).Width
-                                        key2000 = key1061
+                                ' equal widths. Example: widths 56, 320, 140 give iLargestImage = 1
+                                ' and iLargestWidth = 320. If every width is 0, image 0 is used.
+                                For iImage = 0 To track.Artwork.Count - 1
+                                    If track.Artwork(CInt(iImage)).Width > iLargestWidth Then
+                                        iLargestWidth = track.Artwork(CInt(iImage)).Width
+                                        iLargestImage = iImage
                                     End If
                                 Next '
 
@@ -745,7 +745,7 @@ Setupcopyfile:
                             End Try
                             'get our biggest available image 
                             Dim bTestGetImage As System.Drawing.Bitmap
-                            bTestGetImage = track.Artwork(CInt(key2000)).LoadFromFile()
+                            bTestGetImage = track.Artwork(CInt(iLargestImage)).LoadFromFile()
                             If bTestGetImage IsNot Nothing Then
 
                                 Try
@@ -757,7 +757,7 @@ Setupcopyfile:
                                 bTestGetImage.Dispose()
 
                             End If
-                            key2000 = 0
+                            iLargestImage = 0
                         End If
                     End If
 
@@ -768,7 +768,7 @@ Setupcopyfile:
 
                         ' TagLib# picks the format from the file. An unsupported or missing file
                         ' throws here, and the outer Catch skips all tagging for the track.
-                        Dim FileTagLib As TagLib.File = TagLib.File.Create(CStr(sFullPath))
+                        Dim FileTagLib As TagLib.File = TagLib.File.Create(sFullPath)
 
                         If DebugMode Then DebugLogger.LogUnhandledException("Started Setting LibTag Data")
                         Try
