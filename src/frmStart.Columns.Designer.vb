@@ -30,7 +30,7 @@ Partial Class frmStart
     Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mnuDebugOn As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorkerSplash As System.ComponentModel.BackgroundWorker
     Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mnuSearchForiPods As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents VisualStyler1 As SkinSoft.VisualStyler.VisualStyler

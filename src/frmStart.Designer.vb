@@ -93,7 +93,7 @@ Partial Class frmStart
         Me.sBarSelected = New System.Windows.Forms.ToolStripStatusLabel
         Me.sBarProgress = New System.Windows.Forms.ToolStripProgressBar
         Me.BackgroundWorkerBuiltList = New System.ComponentModel.BackgroundWorker
-        Me.BackgroundWorker2 = New System.ComponentModel.BackgroundWorker
+        Me.BackgroundWorkerSplash = New System.ComponentModel.BackgroundWorker
         Me.VisualStyler1 = New SkinSoft.VisualStyler.VisualStyler(Me.components)
         Me.mnuExit = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuStartCopy = New System.Windows.Forms.ToolStripMenuItem

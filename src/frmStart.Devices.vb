@@ -35,7 +35,7 @@ ReSearch:
             PodLib.DebugLogger.LogUnhandledException("FindiPods has started")
             SaveSetting("iDumpClassic", "startup", "iPodFailSafe", "")
             'Wait for the process that runs in the background to be done
-            BackgroundWorker2.RunWorkerAsync()
+            BackgroundWorkerSplash.RunWorkerAsync()
 
             Dim cnt As Long
 
@@ -193,7 +193,7 @@ ReSearch:
         PodLib.DebugLogger.LogUnhandledException("Past iPod SCAN")
         ' The search is over: the splash closes before the list fills or frmNoiPod shows.
         SaveSetting(AppName, AppSettings, "NoSplash", "Yes")
-        Do While BackgroundWorker2.IsBusy
+        Do While BackgroundWorkerSplash.IsBusy
             Thread.Sleep(10)
             Application.DoEvents()
         Loop
@@ -271,13 +271,7 @@ ReSearch:
 
         End If
 
-        Dim dSongLength As Long = 0
-        Dim dSongSize As Long = 0
-
         PodLib.DebugLogger.LogUnhandledException("Choose an iPod to display")
-
-        Dim iDevice As String
-        iDevice = ModMain.iPod.Playlists(0).Title
 
         Try
             PodLib.DebugLogger.LogUnhandledException("Set the iPod to the first one")

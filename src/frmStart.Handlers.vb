@@ -3,16 +3,14 @@ Imports PodLib.Parsers
 Partial Public Class frmStart
     Inherits System.Windows.Forms.Form
 
-    Private Sub cmbPlaylists_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboPlaylists.SelectedIndexChanged
+    Private Sub cboPlaylists_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboPlaylists.SelectedIndexChanged
         If mSkipCBOipodupdate Then
             Return
         End If
         Dim i As Long
-        Dim y As Long
         Dim Pl As iTunesDB.Playlist
         Dim iChosen As Long = cboPlaylists.SelectedIndex
         i = 0
-        y = 0
         Pl = Nothing
         Try
             ' The master playlist is matched by name in any case and with spaces trimmed, and is
@@ -150,14 +148,14 @@ Partial Public Class frmStart
         sBarStatus2.Text = String.Format("Filtered from {0:n0} to {1:n0} objects in {2}ms", lv.Count, olv.Items.Count, sw.ElapsedMilliseconds)
     End Sub
 
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerBuiltList.DoWork
+    Private Sub BackgroundWorkerBuiltList_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerBuiltList.DoWork
         Dim mForm As New frmBuildList
         mForm.StartPosition = FormStartPosition.CenterParent
         mForm.Owner = Me
         mForm.ShowDialog()
     End Sub
 
-    Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
+    Private Sub BackgroundWorkerSplash_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerSplash.DoWork
         ' NoSplash is cleared before the splash is shown.
         SaveSetting(AppName, AppSettings, "NoSplash", "")
         My.Forms.frmSplash.ShowDialog()

@@ -23,13 +23,6 @@ Namespace PodLib.Parsers.iTunesDB
         ''' <summary>The playlist's name; the master playlist's name is the device's name.</summary>
         Public ReadOnly Property Name As String
 
-        ''' <summary>The same as Name.</summary>
-        Public ReadOnly Property Title As String
-            Get
-                Return Name
-            End Get
-        End Property
-
         Public ReadOnly Property IsMaster As Boolean
         Public ReadOnly Property IsPodcastPlaylist As Boolean
         Public ReadOnly Property IsSmartPlaylist As Boolean
