@@ -28,7 +28,7 @@ Partial Class frmLanguage
         Me.cmdGerman = New System.Windows.Forms.Button()
         Me.cmdEng = New System.Windows.Forms.Button()
         Me.visualStyler1 = New SkinSoft.VisualStyler.VisualStyler(Me.components)
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.cmdFrench = New System.Windows.Forms.Button()
         CType(Me.visualStyler1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -74,17 +74,17 @@ Partial Class frmLanguage
         Me.visualStyler1.License = CType(resources.GetObject("visualStyler1.License"), SkinSoft.VisualStyler.Licensing.VisualStylerLicense)
         Me.visualStyler1.LoadVisualStyle(Nothing, "iDump new.vssf")
         '
-        'Button1
+        'cmdFrench
         '
-        Me.Button1.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button1.Image = My.Resources.Resources.flag__fre
-        Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Button1.Location = New System.Drawing.Point(14, 117)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(157, 29)
-        Me.Button1.TabIndex = 3
-        Me.Button1.Text = "    &French"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.cmdFrench.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdFrench.Image = My.Resources.Resources.flag__fre
+        Me.cmdFrench.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmdFrench.Location = New System.Drawing.Point(14, 117)
+        Me.cmdFrench.Name = "cmdFrench"
+        Me.cmdFrench.Size = New System.Drawing.Size(157, 29)
+        Me.cmdFrench.TabIndex = 3
+        Me.cmdFrench.Text = "    &French"
+        Me.cmdFrench.UseVisualStyleBackColor = True
         '
         'frmLanguage
         '
@@ -92,7 +92,7 @@ Partial Class frmLanguage
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(188, 158)
         Me.ControlBox = False
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.cmdFrench)
         Me.Controls.Add(Me.cmdSpanish)
         Me.Controls.Add(Me.cmdGerman)
         Me.Controls.Add(Me.cmdEng)
@@ -114,5 +114,5 @@ Partial Class frmLanguage
     Friend WithEvents cmdGerman As System.Windows.Forms.Button
     Friend WithEvents cmdSpanish As System.Windows.Forms.Button
     Friend WithEvents visualStyler1 As SkinSoft.VisualStyler.VisualStyler
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents cmdFrench As System.Windows.Forms.Button
 End Class

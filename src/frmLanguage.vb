@@ -34,7 +34,7 @@ Public Class frmLanguage
         Me.Close()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub cmdFrench_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFrench.Click
         Action = "French"
         SaveSetting("iDump", "Settings", "language", Action)
         Me.Close()
