@@ -11,24 +11,18 @@ Module ModSub
     ''' </summary>
     Public Const AppName As String = "iDump"
     Public Const AppSettings As String = "Settings"
-    Public Const DeviceNameCutted As String = AppName
     Public Const SRegAppName As String = AppName
     Public Const SRegSectName As String = AppSettings
-    Public Const SRegSubKey1 As String = "OutputFolder"
-    Public Const SRegSubKey3 As String = "Unattended"
-    Public Const SRegSubKey6 As String = "OutputFormat"
-    Public Const SRegSubKey7 As String = "OutputPreview"
-    ''' <summary>
-    ''' LoadSettings checks CRegValue for a stored choice and then reads it under CRegDebugValue2,
-    ''' so both name the value that SaveSettings writes.
-    ''' </summary>
+    Public Const SRegOutputFolder As String = "OutputFolder"
+    Public Const SRegUnattended As String = "Unattended"
+    Public Const SRegOutputFormat As String = "OutputFormat"
+    Public Const SRegOutputPreview As String = "OutputPreview"
     Public Const CRegDebugValue2 As String = "DebugOn"
-    Public Const CRegValue As String = CRegDebugValue2
     ''' <summary>
     ''' The command-line switch that turns logging on. LoadSettings compares it with the lower-cased
     ''' command line, so it must stay lower case.
     ''' </summary>
-    Public Const nEWdEBUGS As String = "/debug"
+    Public Const DebugSwitch As String = "/debug"
 
     ''' <summary>
     ''' True when Apple's MobileDevice.dll is where Apple Mobile Device Support installs it.

@@ -6,9 +6,9 @@ Partial Public Class frmStart
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Relabels every control from LangText by index and saves the chosen language under
-    ''' DeviceNameCutted, section "Settings", key "rLanguage". The status-bar song and selected
-    ''' counts are reset to "0" here, so they show 0 until the code that sets them runs again.
+    ''' Relabels every control from LangText by index and saves the chosen language under AppName,
+    ''' section "Settings", key "rLanguage". The status-bar song and selected counts are reset to
+    ''' "0" here, so they show 0 until the code that sets them runs again.
     ''' </summary>
     Private Sub LanguageChange()
 11890:  On Error GoTo ErrorHandler
@@ -74,16 +74,16 @@ Partial Public Class frmStart
             ' all four unchecked and writes nothing, so the stored setting stays as before.
             Case "French"
 12440:          mnuFrench2.Checked = True
-12450:          SaveSetting(DeviceNameCutted, "Settings", "rLanguage", "French")
+12450:          SaveSetting(AppName, "Settings", "rLanguage", "French")
 12460:      Case "English"
 12470:          mnuEnglish2.Checked = True
-12480:          SaveSetting(DeviceNameCutted, "Settings", "rLanguage", "English")
+12480:          SaveSetting(AppName, "Settings", "rLanguage", "English")
 12490:      Case "German"
 12500:          mnuGerman2.Checked = True
-12510:          SaveSetting(DeviceNameCutted, "Settings", "rLanguage", "German")
+12510:          SaveSetting(AppName, "Settings", "rLanguage", "German")
 12520:      Case "Spanish"
 12530:          mnuSpanish2.Checked = True
-12540:          SaveSetting(DeviceNameCutted, "Settings", "rLanguage", "Spanish")
+12540:          SaveSetting(AppName, "Settings", "rLanguage", "Spanish")
 12550:  End Select
 
 12560:  If DebugOn = True Then

@@ -26,13 +26,13 @@ ContinueSub:
         Dim unAttendedSavedSetting As Long
         Dim Renamer As String
 
-        MusicPath = GetSetting(SRegAppName, SRegSectName, SRegSubKey1, System.Environment.GetFolderPath(Environment.SpecialFolder.MyMusic))
+        MusicPath = GetSetting(SRegAppName, SRegSectName, SRegOutputFolder, System.Environment.GetFolderPath(Environment.SpecialFolder.MyMusic))
         ' A saved folder that no longer exists falls back to My Music instead of being shown.
         If MusicPath = "" Or Not Directory.Exists(MusicPath) Then MusicPath = System.Environment.GetFolderPath(Environment.SpecialFolder.MyMusic)
 
         Renamer = GetSetting(SRegAppName, "Options", "Rename", 1)
 
-        OutPutFormat = GetSetting(SRegAppName, SRegSectName, SRegSubKey6, "<Auto Artwork Saver>\<Artist>\<Album>")
+        OutPutFormat = GetSetting(SRegAppName, SRegSectName, SRegOutputFormat, "<Auto Artwork Saver>\<Artist>\<Album>")
 
         ' The GetSetting default applies only when the key is missing, so a stored empty pattern
         ' needs this separate fallback.
@@ -41,7 +41,7 @@ ContinueSub:
         txtBrowsePath.Text = MusicPath
         txtOutPutFormat.Text = OutPutFormat
 
-        unAttendedSavedSetting = GetSetting(SRegAppName, SRegSectName, SRegSubKey3, 0)
+        unAttendedSavedSetting = GetSetting(SRegAppName, SRegSectName, SRegUnattended, 0)
         If unAttendedSavedSetting = 0 Then
             optUnattended.Checked = False
         Else
@@ -57,9 +57,9 @@ ContinueSub:
             unOpt2.Checked = True
         End If
 
-        ' When CRegValue is missing or empty, logging is switched on whatever the saved debug flag
-        ' says.
-        If GetSetting(SRegAppName, SRegSectName, CRegValue, "") = "" Then
+        ' When no debug choice is stored yet (CRegDebugValue2 missing or empty), logging is switched
+        ' on.
+        If GetSetting(SRegAppName, SRegSectName, CRegDebugValue2, "") = "" Then
             DebugOn = True
             mnuDebugOn2.Checked = True
             mnuDebugOn2.Text = LangText(102)
@@ -74,15 +74,15 @@ ContinueSub:
         End If
 
         ' This runs after the registry checks so the command-line switch wins over a saved "off".
-        ' Command is lower-cased first, so this matches only if nEWdEBUGS is lower case.
-        If Trim(LCase(Command)) = nEWdEBUGS Then
+        ' Command is lower-cased first, so this matches only if DebugSwitch is lower case.
+        If Trim(LCase(Command)) = DebugSwitch Then
             DebugOn = True
             mnuDebugOn2.Checked = True
             mnuDebugOn2.Text = LangText(102)
         End If
 
 
-        lblOutputPreView.Text = GetSetting(SRegAppName, SRegSectName, SRegSubKey7, "")
+        lblOutputPreView.Text = GetSetting(SRegAppName, SRegSectName, SRegOutputPreview, "")
 
         Exit Sub
 ErrorHandling:
@@ -102,20 +102,20 @@ ErrorHandling:
             SaveSetting(SRegAppName, SRegSectName, CRegDebugValue2, True)
         End If
 
-        SaveSetting(SRegAppName, SRegSectName, SRegSubKey1, txtBrowsePath.Text)
-        SaveSetting(SRegAppName, SRegSectName, SRegSubKey6, txtOutPutFormat.Text)
+        SaveSetting(SRegAppName, SRegSectName, SRegOutputFolder, txtBrowsePath.Text)
+        SaveSetting(SRegAppName, SRegSectName, SRegOutputFormat, txtOutPutFormat.Text)
 
         If optUnattended.Checked = True Then
-            SaveSetting(SRegAppName, SRegSectName, SRegSubKey3, 1)
+            SaveSetting(SRegAppName, SRegSectName, SRegUnattended, 1)
         Else
-            SaveSetting(SRegAppName, SRegSectName, SRegSubKey3, 0)
+            SaveSetting(SRegAppName, SRegSectName, SRegUnattended, 0)
         End If
 
         ' If neither option is checked, the stored Rename value is left unchanged.
         If unOpt1.Checked = True Then SaveSetting(SRegAppName, "Options", "Rename", 1)
         If unOpt2.Checked = True Then SaveSetting(SRegAppName, "Options", "Rename", 2)
 
-        SaveSetting(SRegAppName, SRegSectName, SRegSubKey7, lblOutputPreView.Text)
+        SaveSetting(SRegAppName, SRegSectName, SRegOutputPreview, lblOutputPreView.Text)
 
         Exit Sub
 

@@ -12,9 +12,9 @@ Namespace iDumpClassic2013.Tests
         Public Sub MainFormHasTheSongGridColumnsAndTheSavedSettings()
             Ui.Run(Sub()
                        Dim output As String = TheProgram.NewFolder()
-                       SaveSetting(ModSub.SRegAppName, ModSub.SRegSectName, ModSub.SRegSubKey1, output)
-                       SaveSetting(ModSub.SRegAppName, ModSub.SRegSectName, ModSub.SRegSubKey6, "\artist - \title")
-                       SaveSetting(ModSub.SRegAppName, ModSub.SRegSectName, ModSub.SRegSubKey3, 1)
+                       SaveSetting(ModSub.SRegAppName, ModSub.SRegSectName, ModSub.SRegOutputFolder, output)
+                       SaveSetting(ModSub.SRegAppName, ModSub.SRegSectName, ModSub.SRegOutputFormat, "\artist - \title")
+                       SaveSetting(ModSub.SRegAppName, ModSub.SRegSectName, ModSub.SRegUnattended, 1)
 
                        Dim main As frmStart = TheProgram.Start(TheProgram.NewFolder(True))
 
