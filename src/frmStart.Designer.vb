@@ -40,7 +40,7 @@ Partial Class frmStart
         Me.Tab1 = New System.Windows.Forms.TabControl
         Me.TabPage1 = New System.Windows.Forms.TabPage
         Me.olvSongs = New BrightIdeasSoftware.FastDataListView
-        Me.picPictureBox = New System.Windows.Forms.PictureBox
+        Me.picClearSearch = New System.Windows.Forms.PictureBox
         Me.cboPlaylists = New System.Windows.Forms.ComboBox
         Me.cboiDevices = New System.Windows.Forms.ComboBox
         Me.lbliDevice = New System.Windows.Forms.Label
@@ -141,7 +141,7 @@ Partial Class frmStart
         Me.Tab1.SuspendLayout()
         Me.TabPage1.SuspendLayout()
         CType(Me.olvSongs, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.picPictureBox, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picClearSearch, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabPage2.SuspendLayout()
         Me.Frame2.SuspendLayout()
         Me.Frame1.SuspendLayout()
@@ -366,7 +366,7 @@ Partial Class frmStart
         'TabPage1
         '
         Me.TabPage1.Controls.Add(Me.olvSongs)
-        Me.TabPage1.Controls.Add(Me.picPictureBox)
+        Me.TabPage1.Controls.Add(Me.picClearSearch)
         Me.TabPage1.Controls.Add(Me.cboPlaylists)
         Me.TabPage1.Controls.Add(Me.cboiDevices)
         Me.TabPage1.Controls.Add(Me.lbliDevice)
@@ -400,15 +400,15 @@ Partial Class frmStart
         Me.olvSongs.View = System.Windows.Forms.View.Details
         Me.olvSongs.VirtualMode = True
         '
-        'picPictureBox
+        'picClearSearch
         '
-        Me.picPictureBox.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.picPictureBox.Image = My.Resources.Resources.search_clear_Normal1
-        Me.picPictureBox.Location = New System.Drawing.Point(720, 13)
-        Me.picPictureBox.Name = "picPictureBox"
-        Me.picPictureBox.Size = New System.Drawing.Size(19, 19)
-        Me.picPictureBox.TabIndex = 13
-        Me.picPictureBox.TabStop = False
+        Me.picClearSearch.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.picClearSearch.Image = My.Resources.Resources.search_clear_Normal1
+        Me.picClearSearch.Location = New System.Drawing.Point(720, 13)
+        Me.picClearSearch.Name = "picClearSearch"
+        Me.picClearSearch.Size = New System.Drawing.Size(19, 19)
+        Me.picClearSearch.TabIndex = 13
+        Me.picClearSearch.TabStop = False
         '
         'cboPlaylists
         '
@@ -1165,7 +1165,7 @@ Partial Class frmStart
         Me.TabPage1.ResumeLayout(False)
         Me.TabPage1.PerformLayout()
         CType(Me.olvSongs, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.picPictureBox, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picClearSearch, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabPage2.ResumeLayout(False)
         Me.Frame2.ResumeLayout(False)
         Me.Frame2.PerformLayout()

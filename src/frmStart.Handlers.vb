@@ -266,7 +266,7 @@ ErrorHandler:
 
     End Sub
 
-    Private Sub cmdClearSearchBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picPictureBox.Click
+    Private Sub cmdClearSearchBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picClearSearch.Click
         txtSearch.Text = ""
     End Sub
 

@@ -8,7 +8,7 @@ Imports iDumpClassic2013.frmStart
 Partial Public Class frmStart
     Inherits System.Windows.Forms.Form
 
-    Private WithEvents picPictureBox As PictureBox
+    Private WithEvents picClearSearch As PictureBox
 
 
     Public Sub LoadSettings()

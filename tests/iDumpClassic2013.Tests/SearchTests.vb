@@ -3,7 +3,7 @@ Imports iDumpClassic2013
 Namespace iDumpClassic2013.Tests
 
     ''' <summary>
-    ''' Issue: finding iPods at start and on demand, switching device and playlist, filtering the list.
+    ''' Finding iPods at start and on demand, switching device and playlist, filtering the list.
     ''' </summary>
     Public Class SearchTests
         Inherits ProgramTest
@@ -74,7 +74,7 @@ Namespace iDumpClassic2013.Tests
                        Assert.Equal({"Morning Tone", "Evening Tone"}, Titles(main))
                        Assert.StartsWith("Filtered from 5 to 2 objects in ", main.sBarStatus2.Text)
 
-                       Ui.Click(main, "picPictureBox")
+                       Ui.Click(main, "picClearSearch")
                        Assert.Equal("", main.txtSearch.Text)
                        Assert.Equal(AllTitles, Titles(main))
                    End Sub)
