@@ -5,7 +5,7 @@ Imports PodLib.Parsers.iTunesDB
 Namespace iDumpClassic2013.Tests
 
     ''' <summary>
-    ''' Issue: checking tracks and copying them, tagged and with cover art, into the output folder.
+    ''' Checking tracks and copying them, tagged and with cover art, into the output folder.
     ''' </summary>
     Public Class CopyTests
         Inherits ProgramTest

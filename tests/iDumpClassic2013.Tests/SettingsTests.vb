@@ -3,7 +3,7 @@ Imports iDumpClassic2013
 Namespace iDumpClassic2013.Tests
 
     ''' <summary>
-    ''' Issue: settings, language, the debug log, the Help menu, the advert timer, device notices
+    ''' Settings, language, the debug log, the Help menu, the advert timer, device notices
     ''' and the crash report.
     ''' </summary>
     Public Class SettingsTests

@@ -3,7 +3,7 @@ Imports iDumpClassic2013
 Namespace iDumpClassic2013.Tests
 
     ''' <summary>
-    ''' Issue: the program builds and its main window opens.
+    ''' The program builds and its main window opens.
     ''' </summary>
     Public Class StartTests
         Inherits ProgramTest
