@@ -27,12 +27,10 @@ Module ModMain
     ''' </summary>
     Function GetTime() As String
         Dim strTime As String = ""
-        Dim hh, mm, ss, secs, startseconds As String
+        Dim hh, mm, ss As String
         hh = ""
         mm = ""
         ss = ""
-        secs = ""
-        startseconds = ""
 
         hh = Right("0" & Hour(Now()), 2)
         mm = Right("0" & Minute(Now()), 2)
@@ -709,7 +707,7 @@ L0:
             Exit Function
         End If
 
-        Dim c(), char2, path, flname As String
+        Dim c(), flname As String
         Dim i, tlen As Integer
         Dim Tot As Long
         tlen = Len(LongPath)
@@ -731,7 +729,7 @@ L0:
         Dim temp_1 As String
         temp_1 = Left(c(0), diff)
 
-        GetDosPath = path & temp_1 & "\"
+        GetDosPath = temp_1 & "\"
         ' The extension is taken off the last part so that the checksum and the cut apply to the
         ' bare name only. Replace removes every occurrence of those four characters, not just the
         ' one at the end.
