@@ -324,7 +324,7 @@ Err_:
                     ' gives sSrcPath ":ABCD.mp3". Mid keeps at most 10 characters, colon included,
                     ' so a longer name is cut to 10.
                     iColon = InStr(CInt(j), track.FilePath, ":", CompareMethod.Text)
-                    If iColon > 0 Then '
+                    If iColon > 0 Then
                         'have found root directory using ":" so, 
                         sSrcPath = Mid(track.FilePath, CInt(iColon), 10)
                         Exit Do
@@ -381,7 +381,7 @@ Err_:
                             ' FrmCopy_Load lowercases the format. "\artist" is replaced first and
                             ' does not touch "\albumartist", whose "artist" follows an "m". The
                             ' "\albumartist" token receives the album name.
-                            sFullPath = Replace(frmStart.txtOutPutFormat.Text, "\artist", sArtistname)  'timestamp
+                            sFullPath = Replace(frmStart.txtOutPutFormat.Text, "\artist", sArtistname)
                             sFullPath = Replace(sFullPath, "\albumartist", sAlbumName)
                             sFullPath = Replace(sFullPath, "\title", sTrackTitle)
                             sFullPath = Replace(sFullPath, "\genre", sGenre)
@@ -394,7 +394,7 @@ Err_:
                         End Try
 
                         Try
-                            sCopyDir = Replace(frmStart.txtOutPutFormat.Text, "\artist", sArtistname)  'timestamp
+                            sCopyDir = Replace(frmStart.txtOutPutFormat.Text, "\artist", sArtistname)
 
                             sCopyDir = Replace(sCopyDir, "\folder", "")
 
@@ -738,7 +738,7 @@ Setupcopyfile:
                                         iLargestWidth = track.Artwork(CInt(iImage)).Width
                                         iLargestImage = iImage
                                     End If
-                                Next '
+                                Next
 
                             Catch ex As Exception
 
